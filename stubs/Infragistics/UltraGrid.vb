@@ -108,7 +108,6 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Default Public ReadOnly Property Item(ByVal index As Integer) As UltraGridRow
             Get
-                If grid.RowsView Is Nothing Then Throw New ArgumentOutOfRangeException("index")
                 Return New UltraGridRow(grid, grid.RowsView(index))
             End Get
         End Property
