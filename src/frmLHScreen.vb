@@ -31,8 +31,7 @@ Public Class frmLHScreen
         Dim ds As New DataSet
         ' The workbook is expected in the same folder as the executable.
         ds = ReadFromExcel(Application.StartupPath & "\LHScreen.xls")
-        ' Only a Nothing result keeps the current binding. An empty DataSet replaces it and clears
-        ' the grid.
+        ' A Nothing result, from a workbook that could not be read, keeps the current binding.
         If Not ds Is Nothing Then
             dg.DataSource = ds
             ' Binding raises InitializeLayout, which colours the rows.
@@ -53,16 +52,15 @@ Public Class frmLHScreen
             ' This maps the adapter's default source table name to a DataSet table of the same
             ' name, so the sheet data lands in a table called Table.
             dtpAdpter.TableMappings.Add("Table", "Table")
-            ' Fill is the step that opens the workbook, and it runs after ds is already a new
-            ' DataSet. So a missing, locked or unreadable file, or a workbook with no Sheet1,
-            ' normally returns an empty DataSet rather than Nothing. Nothing comes back only if
-            ' the connection or adapter constructor throws.
+            ' Fill is the step that opens the workbook. A missing, locked or unreadable file, or a
+            ' workbook with no Sheet1, makes it throw, and Nothing is returned.
             ds = New DataSet
             dtpAdpter.Fill(ds)
             conn.Close()
 
         Catch objException As Exception
             'do nothing and just return dataset as nothing
+            ds = Nothing
         End Try
         Return ds
     End Function
@@ -447,15 +445,12 @@ Public Class frmLHScreen
         Timer1.Enabled = False
         Dim RN As Integer = 0
         Dim CN As Integer = 0
-        ' When the grid has no rows, nothing in this block runs, including the reload at intCount
-        ' > 19. An empty DataSet from ReadFromExcel therefore leaves the grid empty on every later
-        ' tick, and intCount just keeps growing.
+        ' When the grid has no rows, nothing in this block runs, and only the ElseIf at its end
+        ' rereads the sheet on every 20th tick.
         If Me.dg.Rows.Count > 0 Then
             Dim rnd As New Random()
-            ' Random.Next excludes its upper bound, so RN runs from 0 to Count - 6. With 20 rows
-            ' RN falls in 0..14, and the last five rows are never changed. This call expects at
-            ' least five rows; with exactly five it always returns 0.
-            RN = rnd.Next(0, Me.dg.Rows.Count - 5)
+            ' Random.Next excludes its upper bound, so RN runs from 0 to Count - 1: any row.
+            RN = rnd.Next(0, Me.dg.Rows.Count)
             ' The upper bound is excluded here too, so CN runs from position 8 to the
             ' second-to-last cell. With 16 cells CN falls in 8..14. Which columns these are
             ' depends only on the sheet's column order, so reordering sheet columns changes what
@@ -465,7 +460,7 @@ Public Class frmLHScreen
             ' This test comes first, so a reload overrides every other step. After a reload
             ' intCount runs 1..20, because the reset to 0 is followed by the increment at the end.
             ' The sheet is reread on every 20th tick, and all simulated changes are replaced by
-            ' the file's values. Counts 0, 5, 10 and 13 have no branch below, so those ticks only
+            ' the file's values, if it can be read. Counts 0, 5, 10 and 13 have no branch below, so those ticks only
             ' re-colour.
             If intCount > 19 Then
                 PopulateGrid()
@@ -931,6 +926,12 @@ Public Class frmLHScreen
             ' subsystems of any row newly set to DOWN into NA and removes rows with an empty
             ' Status.
             dg_InitializeLayout(Me, Nothing)
+        ElseIf intCount > 19 Then
+            ' No rows are shown, as after a workbook that could not be read at start, so only the
+            ' reread runs.
+            PopulateGrid()
+            intCount = 0
+            Me.dg.ActiveRow = Nothing
         End If
         intCount = intCount + 1
         Timer1.Enabled = True

@@ -69,7 +69,7 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
-    Public Sub ReadFromExcel_ReadsSheet1AndGivesAnEmptyDataSetForNoWorkbook()
+    Public Sub ReadFromExcel_ReadsSheet1AndGivesNothingForNoWorkbook()
         Dim table As DataTable = frmLHScreen.ReadFromExcel(Sheet("RHScreen.xls")).Tables("Table")
         Assert.Equal(RHColumns, table.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
         Assert.Equal(20, table.Rows.Count)
@@ -79,24 +79,31 @@ Public Class ScreenTests
         Assert.Equal(DBNull.Value, table.Rows(2)("Event  (Comments)"))
 
         For Each notAWorkbook As String In {Sheet("NoSuch.xls"), Sheet("OCTM.exe")}
-            Dim ds As DataSet = frmLHScreen.ReadFromExcel(notAWorkbook)
-            Assert.NotNull(ds)
-            Assert.Empty(ds.Tables)
+            Assert.Null(frmLHScreen.ReadFromExcel(notAWorkbook))
         Next
 
-        ' PopulateGrid binds that empty DataSet in place of the rows it showed.
+        ' PopulateGrid keeps the rows it showed when the workbook cannot be read.
         Dim lh As New frmLHScreen
         opened.Add(lh)
         Dim populateGrid As MethodInfo = GetType(frmLHScreen).GetMethod("PopulateGrid", BindingFlags.NonPublic Or BindingFlags.Instance)
         populateGrid.Invoke(lh, Nothing)
         Assert.Equal(20, lh.dg.Rows.Count)
+        Dim startedWithout As frmLHScreen
         File.Move(Sheet("LHScreen.xls"), Sheet("LHScreen.away"))
         Try
             populateGrid.Invoke(lh, Nothing)
+            startedWithout = Started()
         Finally
             File.Move(Sheet("LHScreen.away"), Sheet("LHScreen.xls"))
         End Try
-        Assert.Equal(0, lh.dg.Rows.Count)
+        Assert.Equal(20, lh.dg.Rows.Count)
+
+        ' A screen started without it shows the sheet from the 20th tick's reread.
+        Assert.Equal(0, startedWithout.dg.Rows.Count)
+        For count As Integer = 0 To 20
+            Tick(startedWithout)
+        Next
+        Assert.Equal(20, startedWithout.dg.Rows.Count)
     End Sub
 
     <Fact>
@@ -169,13 +176,12 @@ Public Class ScreenTests
         Assert.Equal(before, Values(lh))
         Tick(lh)
 
-        ' The row is picked at random, from the first 15; a DOWN row does not change.
+        ' The row is picked at random; a DOWN row does not change.
         Dim after As String(,) = Values(lh)
         Dim changed As List(Of Integer) = Enumerable.Range(0, 20).Where(Function(r) Enumerable.Range(0, 16).Any(Function(c) before(r, c) <> after(r, c))).ToList()
         Assert.True(changed.Count <= 1)
         If changed.Count = 1 Then
             Dim r As Integer = changed(0)
-            Assert.InRange(r, 0, 14)
             Assert.Equal(Cycle(before(r, 3)), after(r, 3))
             Dim c As Integer = Assert.Single(Enumerable.Range(0, 16).Where(Function(k) k <> 3 AndAlso before(r, k) <> after(r, k)))
             Assert.InRange(c, 8, 14)
@@ -199,6 +205,16 @@ Public Class ScreenTests
                 Assert.Equal(If(down, "NA", sheetRows.Rows(r)(c).ToString), reread(r, c))
             Next
         Next
+        Assert.True(lh.Timer1.Enabled)
+
+        ' A sheet of four rows is simulated too.
+        Dim fourRows As DataSet = frmLHScreen.ReadFromExcel(Sheet("LHScreen.xls"))
+        For r As Integer = 19 To 4 Step -1
+            fourRows.Tables("Table").Rows.RemoveAt(r)
+        Next
+        lh.dg.DataSource = fourRows
+        lh.dg.DataBind()
+        Tick(lh)
         Assert.True(lh.Timer1.Enabled)
     End Sub
 End Class
