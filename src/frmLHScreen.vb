@@ -460,8 +460,8 @@ Public Class frmLHScreen
             ' This test comes first, so a reload overrides every other step. After a reload
             ' intCount runs 1..20, because the reset to 0 is followed by the increment at the end.
             ' The sheet is reread on every 20th tick, and all simulated changes are replaced by
-            ' the file's values, if it can be read. Counts 0, 5, 10 and 13 have no branch below, so those ticks only
-            ' re-colour.
+            ' the file's values, if it can be read. Counts 0, 5, 10 and 13 have no branch below,
+            ' so those ticks only re-colour.
             If intCount > 19 Then
                 PopulateGrid()
                 ' The increment at the end of the tick makes the next count 1.
