@@ -44,18 +44,18 @@ Public Class frmLHScreen
     ''' processes. By Jet's default the first sheet row supplies the column names. Every column name
     ''' used in this form must match that header text exactly.
     ''' </summary>
-    Public Shared Function ReadFromExcel(ByVal strTextFileName As String) As DataSet
+    Public Shared Function ReadFromExcel(ByVal strFileName As String) As DataSet
         Dim ds As DataSet = Nothing
         Try
-            Dim conn As New System.Data.OleDb.OleDbConnection("provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strTextFileName & ";Extended Properties='Excel 8.0';")
-            Dim dtpAdpter As New OleDbDataAdapter("select *  from [Sheet1$]", conn)
+            Dim conn As New System.Data.OleDb.OleDbConnection("provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strFileName & ";Extended Properties='Excel 8.0';")
+            Dim adapter As New OleDbDataAdapter("select *  from [Sheet1$]", conn)
             ' This maps the adapter's default source table name to a DataSet table of the same
             ' name, so the sheet data lands in a table called Table.
-            dtpAdpter.TableMappings.Add("Table", "Table")
+            adapter.TableMappings.Add("Table", "Table")
             ' Fill is the step that opens the workbook. A missing, locked or unreadable file, or a
             ' workbook with no Sheet1, makes it throw, and Nothing is returned.
             ds = New DataSet
-            dtpAdpter.Fill(ds)
+            adapter.Fill(ds)
             conn.Close()
 
         Catch objException As Exception
