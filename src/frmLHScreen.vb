@@ -28,7 +28,7 @@ Public Class frmLHScreen
     End Sub
 
     Private Sub PopulateGrid()
-        Dim ds As New DataSet
+        Dim ds As DataSet
         ' The workbook is expected in the same folder as the executable.
         ds = ReadFromExcel(Application.StartupPath & "\LHScreen.xls")
         ' A Nothing result, from a workbook that could not be read, keeps the current binding.
